@@ -7,6 +7,7 @@ Imports System.Web.UI.WebControls
 Imports Cylaza.Sysatro.CAS.Domain
 Partial Class TV_TVMessages
     Inherits System.Web.UI.Page
+    Implements System.Web.SessionState.IRequiresSessionState
     ''' <summary>
     ''' Code-behind for the TV message page. It lists messages, opens an entry panel to add or edit,
     ''' validates input, checks video slots for overlap, and saves or deletes through
@@ -760,4 +761,20 @@ Partial Class TV_TVMessages
             _GenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
+    ''' <summary>
+    ''' The page's static markup text, read by the compiled page class in pieces. Mono's
+    ''' TemplateControl leaves these three members unimplemented, so the page's calls land here.
+    ''' </summary>
+    Private _StringResource As String
+    Protected Shadows Function ReadStringResource() As Object
+        Using _Reader As New System.IO.StreamReader(GetType(TV_TVMessages).Assembly.GetManifestResourceStream("TVMessages.aspx.txt"), System.Text.Encoding.ASCII)
+            Return _Reader.ReadToEnd()
+        End Using
+    End Function
+    Protected Shadows Sub SetStringResourcePointer(ByVal stringResourcePointer As Object, ByVal maxResourceOffset As Integer)
+        _StringResource = stringResourcePointer
+    End Sub
+    Protected Shadows Function CreateResourceBasedLiteralControl(ByVal offset As Integer, ByVal size As Integer, ByVal fAsciiOnly As Boolean) As LiteralControl
+        Return New LiteralControl(_StringResource.Substring(offset, size))
+    End Function
 End Class
