@@ -468,12 +468,11 @@ Partial Class TV_TVMessages
                     If cmbType.Value = "F" Then
                         If Not IsDBNull(DTFill.Rows(0)("TSC_FILENAME")) Then
                             SLno = DTFill.Rows(0)("TSC_FILENAME")
-                            ' The display name is the piece after the first underscore:
-                            ' "123_clip.mp4" shows "clip.mp4" and "123_my_clip.mp4" shows "my". A
-                            ' name without an underscore makes fileArr(1) throw; the catch logs it
-                            ' and the rest of the form stays unfilled.
-                            fileArr = SLno.split("_")
-                            lblfilename.Value = fileArr(1).ToString
+                            ' The display name is everything after the first underscore:
+                            ' "123_my_clip.mp4" shows "my_clip.mp4"; a name without an underscore
+                            ' shows whole.
+                            fileArr = SLno.ToString.Split(New Char() {"_"c}, 2)
+                            lblfilename.Value = fileArr(fileArr.Length - 1)
                         End If
                         ' hifilepath keeps the full stored name, which save sends back as
                         ' TSC_FILENAME.

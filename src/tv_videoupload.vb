@@ -17,7 +17,7 @@ Public Class TV_VideoUpload
     End Property
 
     Public Sub ProcessRequest(ByVal context As HttpContext) Implements IHttpHandler.ProcessRequest
-        Dim _File As HttpPostedFile = context.Request.Files("fileVideo")
+        Dim _File As HttpPostedFile = context.Request.Files("file")
         context.Response.ContentType = "text/html"
         If context.Request.HttpMethod = "POST" AndAlso _File IsNot Nothing AndAlso _File.ContentLength > 0 Then
             Dim _Name As String = Path.GetFileName(_File.FileName)
@@ -32,7 +32,7 @@ Public Class TV_VideoUpload
                 "parent.$('#frame1').hide(); parent.$('#divMsgsEntry').show();</script></body></html>")
         Else
             context.Response.Write("<!DOCTYPE html><html><body>" & If(context.Request.HttpMethod = "POST", "<p>Please choose a file</p>", "") &
-                "<form method=""post"" enctype=""multipart/form-data""><input type=""file"" name=""fileVideo"" /> " &
+                "<form method=""post"" enctype=""multipart/form-data""><input type=""file"" name=""file"" /> " &
                 "<input type=""submit"" value=""Upload"" /></form></body></html>")
         End If
     End Sub
