@@ -18,7 +18,7 @@ Namespace Cylaza.Sysatro.CAS.Core
         ''' </summary>
         Public Sub CheckSession()
             Dim _Context As HttpContext = HttpContext.Current
-            If _Context.Session Is Nothing OrElse _Context.Session("UserCode") Is Nothing Then
+            If _Context.Session("UserCode") Is Nothing Then
                 _Context.Response.Redirect(ConfigurationManager.AppSettings("LoginUrl"), True)
             End If
         End Sub
