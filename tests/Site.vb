@@ -12,9 +12,12 @@ Public Module Site
     Public ReadOnly BaseUrl As String = Environment.GetEnvironmentVariable("TV_BASE_URL")
     Public ReadOnly WebRoot As String = Environment.GetEnvironmentVariable("TV_WEB_ROOT")
 
+    Sub New()
+        AppDomain.CurrentDomain.SetData("DataDirectory", WebRoot & "/App_Data/")
+    End Sub
+
     ' A HoCode of its own for each test, so that lists and rows don't mix.
     Public Function NewHoCode() As String
-        AppDomain.CurrentDomain.SetData("DataDirectory", WebRoot & "/App_Data/")
         Return "H" & Guid.NewGuid().ToString("N").Substring(0, 10)
     End Function
 
