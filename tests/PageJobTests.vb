@@ -66,12 +66,14 @@ Public Class PageJobTests
         Dim _Url = BaseUrl & "/TV/VideoUpload.ashx"
         Assert.Contains("Please choose a file", Encoding.UTF8.GetString(_Upload.UploadValues(_Url, New Specialized.NameValueCollection)))
         Dim _Clip = IO.Path.Combine(IO.Path.GetTempPath(), "clip.mp4")
-        IO.File.WriteAllText(_Clip, "a video")
+        ' A few megabytes, more than nginx keeps in memory, so that the body goes through its temp folder.
+        Dim _Video As New String("v"c, 3 * 1024 * 1024)
+        IO.File.WriteAllText(_Clip, _Video)
         Dim _Answer = Encoding.UTF8.GetString(_Upload.UploadFile(_Url, _Clip))
         Dim _Stored = Regex.Match(_Answer, "id=""storedname"">([^<]*)<").Groups(1).Value
         Assert.Matches("^\d+_clip\.mp4$", _Stored)
         Assert.Contains("getElementById('lblfilename').value = 'clip.mp4'", _Answer)
-        Assert.Equal("a video", IO.File.ReadAllText(IO.Path.Combine(WebRoot, "Videos", _Stored)))
+        Assert.Equal(_Video, IO.File.ReadAllText(IO.Path.Combine(WebRoot, "Videos", _Stored)))
         _Browser.Post("btnAddMessage")
         _Browser.Post("ddlClinic", "CmbDisplayedIn", "SD", "ddlClinic", "C1")
         _Browser.Save("cmbMsgType", "VD", "cmbType", "F", "hifilepath", _Stored, "cmbScheduleType", "P", "txtPeriodFrom", "01/01/2032 10:00",
