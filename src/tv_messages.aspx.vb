@@ -597,7 +597,8 @@ Partial Class TV_TVMessages
         End Try
     End Sub
     ''' <summary>
-    ''' Uses the same defaults as close and also clears hifilepath.
+    ''' Uses the same defaults as close and also clears hifilepath and the hidden schedule copies,
+    ''' so that a new video's slot is checked for overlap.
     ''' </summary>
     Protected Sub btnAddMessage_Click(ByVal sender As Object, ByVal e As System.Web.UI.ImageClickEventArgs) Handles btnAddMessage.Click
         Try
@@ -620,6 +621,10 @@ Partial Class TV_TVMessages
             CHKSpecificDisplay.ClearSelection()
             ddlClinic.ClearSelection()
             hdnTsnSlNo.Value = ""
+            hdnperiodfrom.Value = ""
+            hdnperiodto.Value = ""
+            hdnDailyDisplayFrom.Value = ""
+            hdnDailyDisplayto.Value = ""
             _GenFun.RunScript(Me, "$('#infodiv').hide();", True)
             CHKSpecificDisplay.DataSource = New DataTable
             CHKSpecificDisplay.DataBind()

@@ -53,6 +53,19 @@ Public Class PageRuleTests
         Assert.True(_Browser.Saved())
     End Sub
 
+    <Fact>
+    Public Sub NewAfterAnEditStillChecksAVideosSlot()
+        Dim _Daily = {"cmbMsgType", "VD", "cmbType", "L", "txtLink", "https://media.example/c.mp4", "txtDailyDisplayFrom", "03:00", "txtDailyDisplayTo", "04:00"}
+        _Browser.Post("btnAddMessage")
+        _Browser.Save(_Daily)
+        Assert.True(_Browser.Saved())
+        _Browser.Post(_Browser.Named("$btnedit"))
+        _Browser.Post("btnClose")
+        _Browser.Post("btnAddMessage")
+        _Browser.Save(_Daily)
+        Assert.Contains("ShowError('Warning','Time already allocated')", _Browser.Html)
+    End Sub
+
     <Theory>
     <InlineData("123_my_clip.mp4", "my_clip.mp4", "2034")>
     <InlineData("clip.mp4", "clip.mp4", "2035")>
