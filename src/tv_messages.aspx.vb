@@ -131,7 +131,8 @@ Partial Class TV_TVMessages
                 End If
             End If
             ' These values stay at their defaults unless the matching schedule branch fills them;
-            ' the overlap check and the save read the pair the schedule type set.
+            ' the period branch also fills the time-of-day pair for the overlap check. The save
+            ' reads the pair the schedule type set.
             Dim _ConvertedFrom As DateTime, _ConvertedTo As DateTime
             Dim _ConvertedFromWithDT As DateTime, _ConvertedToWithDTo As DateTime
             If cmbScheduleType.Value = "P" Then
@@ -167,6 +168,9 @@ Partial Class TV_TVMessages
                     divVisibility()
                     Exit Sub
                 End If
+                ' The times of day, for the overlap check against daily slots.
+                _ConvertedFrom = _ConvertedFromWithDT.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
+                _ConvertedTo = _ConvertedToWithDTo.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
             End If
             If cmbScheduleType.Value = "T" Then
                 If txtDailyDisplayFrom.Value = "" Then
@@ -185,6 +189,12 @@ Partial Class TV_TVMessages
                 ' so both values share the same date part and compare by time of day alone. 09:00
                 ' to 17:30 passes, 22:00 to 06:00 across midnight is refused, and equal start and
                 ' end pass.
+                If Not IsDate(txtDailyDisplayFrom.Value.Trim) Or Not IsDate(txtDailyDisplayTo.Value.Trim) Then
+                    _GenFun.RunScript(Me, "ShowError('Warning','Invalid time');", False)
+                    _GenFun.RunScript(Me, "showhidetr();showhidetype();", True)
+                    divVisibility()
+                    Exit Sub
+                End If
                 Dim _DailyStartTime As DateTime = txtDailyDisplayFrom.Value.Trim
                 _ConvertedFrom = _DailyStartTime.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
 
@@ -257,40 +267,42 @@ Partial Class TV_TVMessages
                         If _dt.Rows.Count > 0 Then
                             ' Every candidate is tested whatever clinics or devices either message
                             ' targets; the AC, SD and SC branches apply the same test. A clash
-                            ' needs only the new start to fall inside an existing slot, start
-                            ' inclusive and end exclusive. Against an existing 10:00 to 11:00, a
-                            ' new start of 10:30 is refused and 11:00 is accepted. A new 09:30 to
-                            ' 10:30 is not caught here, because its start lies outside.
+                            ' needs the new slot to start inside an existing slot, start inclusive
+                            ' and end exclusive, or to start before it and end after its start.
+                            ' Against an existing 10:00 to 11:00, 10:30 to 10:45 and 09:30 to
+                            ' 10:30 are refused, 11:00 to 11:30 and 09:00 to 10:00 are accepted.
+                            ' Two periods compare full dates and times; where either is daily,
+                            ' they compare by time of day.
                             For i = 0 To _dt.Rows.Count - 1
                                 If _dt.Rows(i)("TSC_DISPLAYIN") = "AC" Then
-                                    If _dt.Rows(i)("TSC_SCHTYPE") = "P" Then
+                                    If _dt.Rows(i)("TSC_SCHTYPE") = "P" And cmbScheduleType.Value = "P" Then
                                         ' Period rows compare full date and time against the new
-                                        ' period start.
-                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Then
+                                        ' period.
+                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDTo > _dt.Rows(i)("TSD_STARTTIME") Then
                                             _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", False)
                                             Exit Sub
                                         End If
-                                    ElseIf _ConvertedFrom >= CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedFrom < CDate(_dt.Rows(i)("TSD_ENDTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Then
+                                    ElseIf _ConvertedFrom >= CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedFrom < CDate(_dt.Rows(i)("TSD_ENDTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Or _ConvertedFrom < CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedTo > CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Then
                                         _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", True)
                                         Exit Sub
                                     End If
                                 ElseIf _dt.Rows(i)("TSC_DISPLAYIN") = "SD" Then
-                                    If _dt.Rows(i)("TSC_SCHTYPE") = "P" Then
-                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Then
+                                    If _dt.Rows(i)("TSC_SCHTYPE") = "P" And cmbScheduleType.Value = "P" Then
+                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDTo > _dt.Rows(i)("TSD_STARTTIME") Then
                                             _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", True)
                                             Exit Sub
                                         End If
-                                    ElseIf _ConvertedFrom >= CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedFrom < CDate(_dt.Rows(i)("TSD_ENDTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Then
+                                    ElseIf _ConvertedFrom >= CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedFrom < CDate(_dt.Rows(i)("TSD_ENDTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Or _ConvertedFrom < CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedTo > CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Then
                                         _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", True)
                                         Exit Sub
                                     End If
                                 ElseIf _dt.Rows(i)("TSC_DISPLAYIN") = "SC" Then
-                                    If _dt.Rows(i)("TSC_SCHTYPE") = "P" Then
-                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Then
+                                    If _dt.Rows(i)("TSC_SCHTYPE") = "P" And cmbScheduleType.Value = "P" Then
+                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDTo > _dt.Rows(i)("TSD_STARTTIME") Then
                                             _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", True)
                                             Exit Sub
                                         End If
-                                    ElseIf _ConvertedFrom >= CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedFrom < CDate(_dt.Rows(i)("TSD_ENDTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Then
+                                    ElseIf _ConvertedFrom >= CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedFrom < CDate(_dt.Rows(i)("TSD_ENDTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Or _ConvertedFrom < CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) And _ConvertedTo > CDate(_dt.Rows(i)("TSD_STARTTIME")).ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) Then
                                         _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", True)
                                         Exit Sub
                                     End If
@@ -670,11 +682,14 @@ Partial Class TV_TVMessages
         Try
             Dim _Dt As New DataTable
             _Dt = _TVDisplaySystemBLL.GetDisplayDevice(MhCode)
-            ' An empty result leaves the list as it was, so devices bound earlier stay.
+            ' An empty result empties the list, so devices of another clinic cannot stay.
             If _Dt.Rows.Count > 0 Then
                 CHKSpecificDisplay.DataSource = _Dt
                 CHKSpecificDisplay.DataTextField = "TDC_SHORTCODE"
                 CHKSpecificDisplay.DataValueField = "TDN_SLNO"
+                CHKSpecificDisplay.DataBind()
+            Else
+                CHKSpecificDisplay.DataSource = New DataTable
                 CHKSpecificDisplay.DataBind()
             End If
         Catch ex As Exception

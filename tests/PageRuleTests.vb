@@ -40,14 +40,14 @@ Public Class PageRuleTests
     End Function
 
     <Fact>
-    Public Sub AVideoMayNotStartInsideAnotherVideosSlot()
-        For Each _Slot In {({"10:00", "11:00"}, True), ({"10:30", "10:45"}, False), ({"11:00", "11:30"}, True), ({"09:00", "10:30"}, True)}
+    Public Sub AVideosSlotMayNotOverlapAnotherVideosSlot()
+        For Each _Slot In {({"10:00", "11:00"}, True), ({"10:30", "10:45"}, False), ({"11:00", "11:30"}, True), ({"09:00", "10:30"}, False), ({"09:00", "10:00"}, True)}
             _Browser.Post("btnAddMessage")
             _Browser.Save(Video(_Slot.Item1(0), _Slot.Item1(1)))
             Assert.Equal(_Slot.Item2, _Browser.Saved())
             Assert.Equal(Not _Slot.Item2, _Browser.Html.Contains("ShowError('Warning','Time already allocated')"))
         Next
-        ' The first video's start now lies inside the last one's slot; an edit that keeps the schedule isn't checked.
+        ' An edit that keeps the schedule isn't checked against the slots.
         _Browser.Post(_Browser.Named("$btnedit"))
         _Browser.Post("btSave", "txtLink", "https://media.example/b.mp4")
         Assert.True(_Browser.Saved())
