@@ -54,7 +54,6 @@ Partial Class TV_TVMessages
                 _GenFun.RunScript(Me, "$('#infodiv').show();$('#DivViewMsgs').hide();showhidetr();showhidetype();", True)
             End If
         Catch ex As Exception
-            Dim _GenFun As New GenFunction
             _GenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
@@ -72,7 +71,6 @@ Partial Class TV_TVMessages
                 LSTMultiClinic.DataBind()
             End If
         Catch ex As Exception
-            Dim _GenFun As New GenFunction
             _GenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
@@ -91,7 +89,6 @@ Partial Class TV_TVMessages
                 ddlClinic.Items.Insert(0, "----Select-----")
             End If
         Catch ex As Exception
-            Dim _GenFun As New GenFunction
             _GenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
@@ -243,12 +240,8 @@ Partial Class TV_TVMessages
                 End If
             End If
             If cmbMsgType.Value = "VD" Then
-                Dim _TVDisplaySystemBLL As New TVDisplaySystemBLL
                 Dim _dt As New DataTable
                 Dim _dtFilter As New DataTable
-                Dim _StartTime As DateTime = Nothing
-                Dim _EndTime As DateTime = Nothing
-                Dim _WithDTCheck As DateTime = Nothing
 
                 ' The overlap check runs only when a schedule field differs from the hidden copy
                 ' taken when an edit was opened. An edit that changes only the text, file, link or
@@ -419,7 +412,6 @@ Partial Class TV_TVMessages
             End If
             _GenFun.RunScript(Me, "$('#btnAddMessage').focus();", True)
         Catch ex As Exception
-            Dim _GenFun As New GenFunction
             _GenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
@@ -584,7 +576,6 @@ Partial Class TV_TVMessages
             End If
             'End Delete
         Catch ex As Exception
-            Dim _GenFun As New GenFunction
             _GenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
