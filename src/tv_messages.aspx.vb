@@ -456,7 +456,7 @@ Partial Class TV_TVMessages
 
 
         Try
-            Dim SLno As Object
+            Dim StoredFileName As Object
             If e.CommandName = "Edit" Then
                 Dim Index As Integer
                 divBackground.Visible = True
@@ -471,11 +471,11 @@ Partial Class TV_TVMessages
                     cmbType.Value = IIf(Not IsDBNull(DTFill.Rows(0)("TSC_FILETYPE")), DTFill.Rows(0)("TSC_FILETYPE"), "")
                     If cmbType.Value = "F" Then
                         If Not IsDBNull(DTFill.Rows(0)("TSC_FILENAME")) Then
-                            SLno = DTFill.Rows(0)("TSC_FILENAME")
+                            StoredFileName = DTFill.Rows(0)("TSC_FILENAME")
                             ' The display name is everything after the first underscore:
                             ' "123_my_clip.mp4" shows "my_clip.mp4"; a name without an underscore
                             ' shows whole.
-                            fileArr = SLno.ToString.Split(New Char() {"_"c}, 2)
+                            fileArr = StoredFileName.ToString.Split(New Char() {"_"c}, 2)
                             lblfilename.Value = fileArr(fileArr.Length - 1)
                         End If
                         ' hifilepath keeps the full stored name, which save sends back as
