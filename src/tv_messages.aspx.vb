@@ -131,7 +131,7 @@ Partial Class TV_TVMessages
             ' the period branch also fills the time-of-day pair for the overlap check. The save
             ' reads the pair the schedule type set.
             Dim _ConvertedFrom As DateTime, _ConvertedTo As DateTime
-            Dim _ConvertedFromWithDT As DateTime, _ConvertedToWithDTo As DateTime
+            Dim _ConvertedFromWithDT As DateTime, _ConvertedToWithDT As DateTime
             If cmbScheduleType.Value = "P" Then
                 If txtPeriodFrom.Value = "" Then
                     _GenFun.RunScript(Me, "ShowError('Warning','Please enter from date');", False)
@@ -151,7 +151,7 @@ Partial Class TV_TVMessages
                     divVisibility()
                     Exit Sub
                 End If
-                If Not _GenFun.ConvertToDate(txtPeriodTo.Value.Trim, _ConvertedToWithDTo, "dd/MM/yyyy HH:mm") Then
+                If Not _GenFun.ConvertToDate(txtPeriodTo.Value.Trim, _ConvertedToWithDT, "dd/MM/yyyy HH:mm") Then
                     _GenFun.RunScript(Me, "ShowError('Warning','Invalid to date');", False)
                     _GenFun.RunScript(Me, "showhidetr();showhidetype();", True)
                     divVisibility()
@@ -159,7 +159,7 @@ Partial Class TV_TVMessages
                 End If
                 ' Equal from and to are accepted; only a from later than to is refused. Both must
                 ' match dd/MM/yyyy HH:mm, day first, with time to the minute.
-                If _ConvertedFromWithDT > _ConvertedToWithDTo Then
+                If _ConvertedFromWithDT > _ConvertedToWithDT Then
                     _GenFun.RunScript(Me, "ShowError('Warning','From date cannot be greater than to Date');", False)
                     _GenFun.RunScript(Me, "showhidetr();showhidetype();", True)
                     divVisibility()
@@ -167,7 +167,7 @@ Partial Class TV_TVMessages
                 End If
                 ' The times of day, for the overlap check against daily slots.
                 _ConvertedFrom = _ConvertedFromWithDT.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
-                _ConvertedTo = _ConvertedToWithDTo.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
+                _ConvertedTo = _ConvertedToWithDT.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
             End If
             If cmbScheduleType.Value = "T" Then
                 If txtDailyDisplayFrom.Value = "" Then
@@ -271,7 +271,7 @@ Partial Class TV_TVMessages
                                     If _dt.Rows(i)("TSC_SCHTYPE") = "P" And cmbScheduleType.Value = "P" Then
                                         ' Period rows compare full date and time against the new
                                         ' period.
-                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDTo > _dt.Rows(i)("TSD_STARTTIME") Then
+                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDT > _dt.Rows(i)("TSD_STARTTIME") Then
                                             _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", False)
                                             Exit Sub
                                         End If
@@ -281,7 +281,7 @@ Partial Class TV_TVMessages
                                     End If
                                 ElseIf _dt.Rows(i)("TSC_DISPLAYIN") = "SD" Then
                                     If _dt.Rows(i)("TSC_SCHTYPE") = "P" And cmbScheduleType.Value = "P" Then
-                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDTo > _dt.Rows(i)("TSD_STARTTIME") Then
+                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDT > _dt.Rows(i)("TSD_STARTTIME") Then
                                             _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", True)
                                             Exit Sub
                                         End If
@@ -291,7 +291,7 @@ Partial Class TV_TVMessages
                                     End If
                                 ElseIf _dt.Rows(i)("TSC_DISPLAYIN") = "SC" Then
                                     If _dt.Rows(i)("TSC_SCHTYPE") = "P" And cmbScheduleType.Value = "P" Then
-                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDTo > _dt.Rows(i)("TSD_STARTTIME") Then
+                                        If _ConvertedFromWithDT >= _dt.Rows(i)("TSD_STARTTIME") And _ConvertedFromWithDT < _dt.Rows(i)("TSD_ENDTIME") Or _ConvertedFromWithDT < _dt.Rows(i)("TSD_STARTTIME") And _ConvertedToWithDT > _dt.Rows(i)("TSD_STARTTIME") Then
                                             _GenFun.RunScript(Me, "ShowError('Warning','Time already allocated');", True)
                                             Exit Sub
                                         End If
@@ -329,7 +329,7 @@ Partial Class TV_TVMessages
                     .PeriodTo = _ConvertedTo
                 ElseIf cmbScheduleType.Value = "P" Then
                     .PeriodFrom = _ConvertedFromWithDT
-                    .PeriodTo = _ConvertedToWithDTo
+                    .PeriodTo = _ConvertedToWithDT
                 End If
                 If chkMsgActive.Checked = True Then
                     .TscStatus = "Y"
